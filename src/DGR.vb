@@ -10,7 +10,7 @@ Public Class DGR
     ' INIFile by Nini
     Dim Cfg As New IniConfigSource(Application.StartupPath & "\dgr.ini")
     ' Skin Path
-    Dim SkPath As String = (Application.StartupPath & "\Skins\" & Cfg.Configs("GUI").Get("SkinName"))
+    Dim SkPath As String = (Application.StartupPath & "/Skins/" & Cfg.Configs("GUI").Get("SkinName"))
     ' Skin INIFile by Nini
     Dim SkCfg As New IniConfigSource(SkPath & "\skin.ini")
 
@@ -119,23 +119,23 @@ Public Class DGR
 
             If ToolBar = True Then
                 ' ToolBar Skin
-                Me.bBack.Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("TOOLBAR").Get("icoBack"))
-                Me.bNow.Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("TOOLBAR").Get("icoNow"))
-                Me.bNext.Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("TOOLBAR").Get("icoNext"))
-                Me.bDir.Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("TOOLBAR").Get("icoDir"))
-                Me.bZip.Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("TOOLBAR").Get("icoZip"))
-                Me.bSlide.Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("TOOLBAR").Get("icoSlide"))
-                Me.bSlideBack.Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("TOOLBAR").Get("icoSlideBack"))
-                Me.bSlideForward.Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("TOOLBAR").Get("icoSlideForward"))
-                Me.bSlideOFF.Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("TOOLBAR").Get("icoSlideOFF"))
-                Me.bSlideON.Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("TOOLBAR").Get("icoSlideON"))
+                Me.bBack.Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("TOOLBAR").Get("icoBack"))
+                Me.bNow.Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("TOOLBAR").Get("icoNow"))
+                Me.bNext.Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("TOOLBAR").Get("icoNext"))
+                Me.bDir.Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("TOOLBAR").Get("icoDir"))
+                Me.bZip.Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("TOOLBAR").Get("icoZip"))
+                Me.bSlide.Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("TOOLBAR").Get("icoSlide"))
+                Me.bSlideBack.Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("TOOLBAR").Get("icoSlideBack"))
+                Me.bSlideForward.Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("TOOLBAR").Get("icoSlideForward"))
+                Me.bSlideOFF.Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("TOOLBAR").Get("icoSlideOFF"))
+                Me.bSlideON.Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("TOOLBAR").Get("icoSlideON"))
             End If
 
             If StatusBar = True Then
                 ' StatusBar Skin
-                Me.SB.Items("sbFileName").Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("STATUSBAR").Get("icoFileName"))
-                Me.SB.Items("sbFileSize").Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("STATUSBAR").Get("icoFileSize"))
-                Me.SB.Items("sbImageSize").Image = Image.FromFile(SkPath & "\" & SkCfg.Configs("STATUSBAR").Get("icoImageSize"))
+                Me.SB.Items("sbFileName").Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("STATUSBAR").Get("icoFileName"))
+                Me.SB.Items("sbFileSize").Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("STATUSBAR").Get("icoFileSize"))
+                Me.SB.Items("sbImageSize").Image = Image.FromFile(SkPath & "/" & SkCfg.Configs("STATUSBAR").Get("icoImageSize"))
             End If
         Catch ex As Exception
             Exit Sub
@@ -145,7 +145,8 @@ Public Class DGR
     ''' <summary>
     ''' Shows the strip for the picked date, downloading it first if it is not in the archive. For 5
     ''' March 2004 the file is ga040305.gif under StartupPath\Garfield\2004. Fichier uses a
-    ''' backslash and the other calls use "2004/" and "\", which name the same file on Windows.
+    ''' backslash, Image.FromFile "/" alone (Mono's native loader takes no backslash) and the other
+    ''' calls use "2004/" and "\", which name the same file on Windows and under MONO_IOMAP.
     ''' </summary>
     Private Sub Cal_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Cal.ValueChanged
         Try
@@ -172,7 +173,7 @@ Public Class DGR
                     File.Delete(Application.StartupPath & "\Garfield\" & ServerFolder & "\" & ComicName)
                 End If
                 ' and is OK, Set new image
-                Me.Pic.Image = Image.FromFile(Application.StartupPath & "\Garfield\" & ServerFolder & "\" & ComicName)
+                Me.Pic.Image = Image.FromFile(Application.StartupPath & "/Garfield/" & ServerFolder & ComicName)
             Else
                 ' if file doesnt exist
                 If Not File.Exists(Application.StartupPath & "\Garfield\" & ServerFolder & "\" & ComicName) Then
@@ -198,7 +199,7 @@ Public Class DGR
             ElseIf Fichier.Length = 1 Then
                 File.Delete(Application.StartupPath & "\Garfield\" & ServerFolder & "\" & ComicName)
             End If
-            Me.Pic.Image = Image.FromFile(Application.StartupPath & "\Garfield\" & ServerFolder & "\" & ComicName)
+            Me.Pic.Image = Image.FromFile(Application.StartupPath & "/Garfield/" & ServerFolder & ComicName)
 
             ' Format FileSize Value
             If Fichier.Length > (1024 * 1024) Then
