@@ -1,8 +1,3 @@
-Imports System.Globalization
-Imports System.Net
-Imports System.Net.Sockets
-Imports System.Threading
-
 ''' <summary>
 ''' Lays dgr.ini and strips where the program reads them (Application.StartupPath, the runner's
 ''' folder) and opens DGR as the program does. Every request goes to 127.0.0.1: http_proxy names
@@ -24,7 +19,7 @@ Module Reader
     End Sub
 
     Function Open() As DGR
-        Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
+        Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.InvariantCulture
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & DeadPort)
         Dim f As New DGR()
         f.Show()
@@ -42,7 +37,7 @@ Module Reader
         Dim limit As Date = Date.Now.AddSeconds(10)
         Do Until done() OrElse Date.Now > limit
             Application.DoEvents()
-            Thread.Sleep(10)
+            Threading.Thread.Sleep(10)
         Loop
         Return done()
     End Function

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 Public Class ToolbarTests
     <Fact> Sub Navigation_StepsOneDayAndKeepsTheDateAtEitherEnd()
         Prepare("2004-03-05")
