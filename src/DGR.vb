@@ -161,6 +161,8 @@ Public Class DGR
             Dim LocalFolder As String = Me.Cal.Value.Date.Year & "\"
             ' Set local file path
             Dim Fichier As New FileInfo(Application.StartupPath & "\Garfield\" & LocalFolder & ComicName)
+            ' Image shown before the new one, disposed once replaced so its file is not held
+            Dim Shown As Image
 
             ' if file exist
             If File.Exists(Application.StartupPath & "\Garfield\" & ServerFolder & "\" & ComicName) Then
@@ -173,7 +175,9 @@ Public Class DGR
                     File.Delete(Application.StartupPath & "\Garfield\" & ServerFolder & "\" & ComicName)
                 End If
                 ' and is OK, Set new image
+                Shown = Me.Pic.Image
                 Me.Pic.Image = Image.FromFile(Application.StartupPath & "/Garfield/" & ServerFolder & ComicName)
+                If Shown IsNot Nothing Then Shown.Dispose()
             Else
                 ' if file doesnt exist
                 If Not File.Exists(Application.StartupPath & "\Garfield\" & ServerFolder & "\" & ComicName) Then
@@ -199,7 +203,9 @@ Public Class DGR
             ElseIf Fichier.Length = 1 Then
                 File.Delete(Application.StartupPath & "\Garfield\" & ServerFolder & "\" & ComicName)
             End If
+            Shown = Me.Pic.Image
             Me.Pic.Image = Image.FromFile(Application.StartupPath & "/Garfield/" & ServerFolder & ComicName)
+            If Shown IsNot Nothing Then Shown.Dispose()
 
             ' Format FileSize Value
             If Fichier.Length > (1024 * 1024) Then
@@ -277,9 +283,10 @@ Public Class DGR
             pProgress.Maximum = 0
             Return True
         Catch ex As Exception
-            ' Closes the file so it is not held open. What was written stays on disk for the
-            ' caller's size check.
+            ' Closes the file and the response so neither is held open. What was written stays on
+            ' disk for the caller's size check.
             If saveFile IsNot Nothing Then saveFile.Close()
+            If URLRes IsNot Nothing Then URLRes.Close()
             Return False
         End Try
     End Function
@@ -338,10 +345,11 @@ Public Class DGR
 
     Private Sub bSlideOFF_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bSlideOFF.Click
         ' The OFF item is shown while stopped and ON while running. Clicking either swaps them and
-        ' sets the timer to match.
+        ' sets the timer to match; starting applies the interval box.
         Me.bSlideOFF.Visible = False
         Me.bSlideON.Visible = True
         Me.Timer.Enabled = True
+        Me.bSlideTime_TextChanged(sender, e)
     End Sub
 
     Private Sub bSlideON_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bSlideON.Click
@@ -371,7 +379,7 @@ Public Class DGR
     End Sub
 
     Private Sub bSlideTime_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles bSlideTimer.TextChanged
-        ' Edits made while stopped leave the interval unchanged.
+        ' Edits made while stopped are applied when the slideshow starts.
         If Timer.Enabled = True Then
             ' Case the textbox's value is empty
             If Me.bSlideTimer.Text = "" Then
@@ -379,8 +387,12 @@ Public Class DGR
                 ' that second pass sees "1000".
                 Me.bSlideTimer.Text = "1000"
             End If
-            ' Change Interval Value
-            Me.Timer.Interval = Me.bSlideTimer.Text
+            ' Change Interval Value; text that is no whole number above 0 keeps the last one
+            Try
+                Me.Timer.Interval = Me.bSlideTimer.Text
+            Catch ex As Exception
+                Exit Sub
+            End Try
         End If
     End Sub
 
@@ -415,8 +427,8 @@ Public Class DGR
     End Sub
 
     Private Sub bZip_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bZip.Click
-        ' zip.exe gets relative names, so Garfield.zip and the Garfield folder are resolved
-        ' against the process's current directory.
+        ' zip.exe gets relative names, and Shell starts it in the program folder, so Garfield.zip
+        ' is made there from the Garfield folder beside it.
         Try
             ' Create Garfield.zip by the Garfield Folder
             ' Need zip.exe in Application Start Path
@@ -444,6 +456,7 @@ Public Class DGR
                 .FileName = FileName
                 .Arguments = Arguments
                 .WindowStyle = WinStyle
+                .WorkingDirectory = Application.StartupPath
             End With
             mProcess.Start()
         Catch ex As Exception

@@ -34,10 +34,13 @@ Public Class ToolbarTests
             Assert.Equal(1000, timer.Interval)
             slide.DropDownItems("bSlideOFF").PerformClick()
             Assert.True(timer.Enabled)
+            Assert.Equal(200, timer.Interval)
             Assert.False(slide.DropDownItems("bSlideOFF").Available)
             Assert.True(slide.DropDownItems("bSlideON").Available)
             box.Text = ""
             Assert.Equal("1000", box.Text)
+            Assert.Equal(1000, timer.Interval)
+            box.Text = "x"
             Assert.Equal(1000, timer.Interval)
             box.Text = "200"
             Assert.Equal(200, timer.Interval)
