@@ -91,7 +91,6 @@ Public Class ToolbarTests
         Strip(Path.Combine(Dir, "Garfield"), #3/5/2004#, 600, 180, 1024)
         Dim zip As String = Path.Combine(Dir, "Garfield.zip")
         File.Delete(zip)
-        Environment.CurrentDirectory = Dir
         Using f As DGR = Open()
             Ctl(f, "TB").Items("bZip").PerformClick()
             Assert.True(Pump(Function() File.Exists(zip)))
