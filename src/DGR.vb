@@ -349,7 +349,7 @@ Public Class DGR
         Me.bSlideOFF.Visible = False
         Me.bSlideON.Visible = True
         Me.Timer.Enabled = True
-        Me.bSlideTime_TextChanged(sender, e)
+        Me.bSlideTimer_TextChanged(sender, e)
     End Sub
 
     Private Sub bSlideON_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bSlideON.Click
@@ -378,7 +378,7 @@ Public Class DGR
         End If
     End Sub
 
-    Private Sub bSlideTime_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles bSlideTimer.TextChanged
+    Private Sub bSlideTimer_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles bSlideTimer.TextChanged
         ' Edits made while stopped are applied when the slideshow starts.
         If Timer.Enabled = True Then
             ' Case the textbox's value is empty
