@@ -210,12 +210,12 @@ Public Class DGR
             ' Format FileSize Value
             If Fichier.Length > (1024 * 1024) Then
                 ' For example, 2,621,440 bytes shows as 2.50 mb and 1,536 bytes as 1.50 kb.
-                FS = (FormatNumber((Fichier.Length / 1024) / 1024, 2)).ToString.Trim & " mb"
+                FS = FormatNumber((Fichier.Length / 1024) / 1024, 2).Trim & " mb"
             ElseIf Fichier.Length > (1024) Then
-                FS = (FormatNumber(Fichier.Length / 1024, 2)).ToString.Trim & " kb"
+                FS = FormatNumber(Fichier.Length / 1024, 2).Trim & " kb"
             Else
                 ' The tests are strict, so exactly 1024 bytes stays in bytes.
-                FS = (FormatNumber(Fichier.Length, 2)).ToString.Trim & " b"
+                FS = FormatNumber(Fichier.Length, 2).Trim & " b"
             End If
 
             ' Send Value on SB
@@ -225,7 +225,7 @@ Public Class DGR
             Me.SB.Items("sbFileSize").Text = FS
 
             ' Resize Form To Fit the Comic's Size
-            Me.MinimumSize = New Size(New Point(500, 200))
+            Me.MinimumSize = New Size(500, 200)
             ' The extra 10 and 108 pixels leave room for the border, the menu, tool and status
             ' strips. A 600x180 strip gives a 610x288 window, and MinimumSize keeps narrower
             ' strips at 500 wide.
