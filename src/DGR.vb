@@ -245,8 +245,7 @@ Public Class DGR
         Dim saveFile As FileStream = Nothing
         Try
             saveFile = New FileStream(FileName, System.IO.FileMode.Create)
-            ' VB array bounds are inclusive, so this holds 1000 bytes, matching the Read count
-            ' below.
+            ' VB array bounds are inclusive, so this holds 1000 bytes.
             Dim buffer(999) As Byte
             Dim sReader As Stream
             URLReq = WebRequest.Create(sURL)
@@ -268,7 +267,7 @@ Public Class DGR
             ' the download then returns False.
             pProgress.Maximum = URLRes.ContentLength
             Do
-                iBytesRead = sReader.Read(buffer, 0, 1000)
+                iBytesRead = sReader.Read(buffer, 0, buffer.Length)
                 If pProgress.Value + iBytesRead <= pProgress.Maximum Then
                     pProgress.Value += iBytesRead
                 Else
